@@ -190,7 +190,7 @@ Public Class SearchResultsForm
                     Debug.Print("Error on doc: " & File.FullName)
                 Finally
                     If Not IsNothing(PerfectScriptObject) Then
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(PerfectScriptObject)
+                        My.Application.ReleaseCom(PerfectScriptObject)
                         PerfectScriptObject = Nothing
                     End If
                 End Try
@@ -254,10 +254,10 @@ Public Class SearchResultsForm
 
                     Next
                     AcrobatUnreleased = False
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(AcrobatObject)
+                    My.Application.ReleaseCom(AcrobatObject)
                     AcrobatObject = Nothing
                 Catch
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(AcrobatObject)
+                    My.Application.ReleaseCom(AcrobatObject)
                     AcrobatObject = Nothing
                 End Try
 
@@ -394,7 +394,8 @@ Public Class SearchResultsForm
                 CatPostMatchWords = GetNWordsFromStringStartEnd(content, OldWordsToGetFromNextPage, True)
                 ' PageNum without +1 is the held match's own page in one-based numbering, because
                 ' the match belongs to the previous zero-based page.
-                SearchResultsGrid.Rows.Add("", "Page " & Convert.ToString(PageNum), OldMatchValue & CatPostMatchWords)
+                SearchResultsGrid.Rows.Add(If(IsFirstResult, FileName, ""), "Page " & Convert.ToString(PageNum), OldMatchValue & CatPostMatchWords)
+                IsFirstResult = False
                 OldWordsToGetFromNextPage = 0
                 HoldOn = False
                 ' Assigning Nothing to an Integer stores 0.
@@ -461,7 +462,8 @@ Public Class SearchResultsForm
             Dim CatPreMatchWords As String = ""
             Dim CatPostMatchWords As String = ""
             CatPostMatchWords = GetNWordsFromStringStartEnd(content, OldWordsToGetFromNextPage, True)
-            SearchResultsGrid.Rows.Add("", "Page " & Convert.ToString(PageNum), OldMatchValue & CatPostMatchWords)
+            SearchResultsGrid.Rows.Add(If(IsFirstResult, FileName, ""), "Page " & Convert.ToString(PageNum), OldMatchValue & CatPostMatchWords)
+            IsFirstResult = False
             OldWordsToGetFromNextPage = 0
             HoldOn = False
             HoldPage = Nothing

@@ -61,7 +61,8 @@ Namespace My
         End Sub
         Public Sub ReleaseCom(ByRef o As Object)
 
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(o)
+            ' Only a COM object can be released; the stand-ins in stubs/ are plain objects.
+            If System.Runtime.InteropServices.Marshal.IsComObject(o) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(o)
 
         End Sub
 
