@@ -49,6 +49,15 @@ Namespace DGVPrinterHelper
         End Sub
 
         Private Sub Document_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles Document.PrintPage
+            ' Mono's printer surface places and sizes text as if hundredths of an inch were points, so a
+            ' printed page is laid out in points with the font scaled to match; a preview page is not.
+            Dim Unit As Single = 1
+            Dim CellFont As Font = Grid.DefaultCellStyle.Font
+            If Not Document.PrintController.IsPreview Then
+                Unit = 0.72
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                CellFont = New Font(CellFont.FontFamily, CellFont.Size * Unit, CellFont.Style)
+            End If
             Dim Columns As New List(Of DataGridViewColumn)
             For Each Column As DataGridViewColumn In Grid.Columns
                 If Column.Visible Then Columns.Add(Column)
@@ -58,17 +67,14 @@ Namespace DGVPrinterHelper
             Dim Widths As New List(Of Single)
             Dim Headers As New List(Of String)
             For Each Column In Columns
-                Widths.Add(If(ColumnWidths.ContainsKey(Column.Name), ColumnWidths(Column.Name), Column.Width))
+                Widths.Add(Unit * If(ColumnWidths.ContainsKey(Column.Name), ColumnWidths(Column.Name), Column.Width))
                 Headers.Add(Column.HeaderText)
             Next
 
-            Dim Left As Single = e.MarginBounds.Left
-            If TableAlignment = Alignment.Center Then Left += Math.Max(0, (e.MarginBounds.Width - Widths.Sum()) / 2)
-            Dim Top As Single = e.MarginBounds.Top
-            Dim CellFont As Font = Grid.DefaultCellStyle.Font
-            Using HeaderFont As New Font(CellFont, FontStyle.Bold)
-                Top += DrawRow(e.Graphics, HeaderFont, Headers, Widths, Left, Top)
-            End Using
+            Dim Left As Single = Unit * e.MarginBounds.Left
+            If TableAlignment = Alignment.Center Then Left += Math.Max(0, (Unit * e.MarginBounds.Width - Widths.Sum()) / 2)
+            Dim Top As Single = Unit * e.MarginBounds.Top
+            Top += DrawRow(e.Graphics, CellFont, Headers, Widths, Left, Top)
 
             Dim RowsOnPage As Integer = 0
             Do While NextRow < Grid.Rows.Count
@@ -77,7 +83,7 @@ Namespace DGVPrinterHelper
                     Texts.Add(Convert.ToString(Grid.Rows(NextRow).Cells(Column.Index).Value))
                 Next
                 ' A row that does not fit goes to the next page, unless it is the page's first.
-                If RowsOnPage > 0 And Top + RowHeight(e.Graphics, CellFont, Texts, Widths) > e.MarginBounds.Bottom Then Exit Do
+                If RowsOnPage > 0 And Top + RowHeight(e.Graphics, CellFont, Texts, Widths) > Unit * e.MarginBounds.Bottom Then Exit Do
                 Top += DrawRow(e.Graphics, CellFont, Texts, Widths, Left, Top)
                 NextRow += 1
                 RowsOnPage += 1
