@@ -39,7 +39,9 @@ Friend Module TestHelpers
                             Messages.Add(Shown.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Shown))
                             Shown.DialogResult = DialogResult.Yes
                         Case "DialogForm"
-                            AllControls(Shown).OfType(Of Button).First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
+                            ' Clicked after this tick returns, so that a prompt it opens gets ticks too.
+                            Dim Accept = AllControls(Shown).OfType(Of Button).First(Function(b) b.Text = "Save" Or b.Text = "Open")
+                            Shown.BeginInvoke(New MethodInvoker(AddressOf Accept.PerformClick))
                         Case Else
                             If OnForm IsNot Nothing Then OnForm(Shown)
                             Shown.Close()
