@@ -50,6 +50,8 @@ Namespace My
             ' once without running Shutdown.
             If checkRegKey() = False Then
                 FormDALLETIALicense.ShowDialog()
+                ' Disposed here: under Mono an undisposed form's finalizer fails when End stops the process.
+                FormDALLETIALicense.Dispose()
                 If checkRegKey() = False Then
                     End
                 End If
