@@ -7,7 +7,6 @@ Namespace DGVPrinterHelper
     Public Class DGVPrinter
 
         Public Enum ColumnWidthSetting
-            CellWidth
             DataWidth
         End Enum
 
@@ -16,7 +15,7 @@ Namespace DGVPrinterHelper
             Center
         End Enum
 
-        Public ColumnWidth As ColumnWidthSetting = ColumnWidthSetting.CellWidth
+        Public ColumnWidth As ColumnWidthSetting
         Public TableAlignment As Alignment = Alignment.Left
         ''' <summary>Width of each column by column name, in the page's hundredths of an inch.</summary>
         Public ColumnWidths As New Dictionary(Of String, Single)
@@ -74,7 +73,7 @@ Namespace DGVPrinterHelper
             Dim Left As Single = Unit * e.MarginBounds.Left
             If TableAlignment = Alignment.Center Then Left += Math.Max(0, (Unit * e.MarginBounds.Width - Widths.Sum()) / 2)
             Dim Top As Single = Unit * e.MarginBounds.Top
-            Top += DrawRow(e.Graphics, CellFont, Headers, Widths, Left, Top)
+            Top += DrawRow(e.Graphics, CellFont, Headers, Widths, Left, Top, RowHeight(e.Graphics, CellFont, Headers, Widths))
 
             Dim RowsOnPage As Integer = 0
             Do While NextRow < Grid.Rows.Count
@@ -83,8 +82,9 @@ Namespace DGVPrinterHelper
                     Texts.Add(Convert.ToString(Grid.Rows(NextRow).Cells(Column.Index).Value))
                 Next
                 ' A row that does not fit goes to the next page, unless it is the page's first.
-                If RowsOnPage > 0 And Top + RowHeight(e.Graphics, CellFont, Texts, Widths) > Unit * e.MarginBounds.Bottom Then Exit Do
-                Top += DrawRow(e.Graphics, CellFont, Texts, Widths, Left, Top)
+                Dim Height = RowHeight(e.Graphics, CellFont, Texts, Widths)
+                If RowsOnPage > 0 And Top + Height > Unit * e.MarginBounds.Bottom Then Exit Do
+                Top += DrawRow(e.Graphics, CellFont, Texts, Widths, Left, Top, Height)
                 NextRow += 1
                 RowsOnPage += 1
             Loop
@@ -99,9 +99,8 @@ Namespace DGVPrinterHelper
             Return Height + 4
         End Function
 
-        ''' <summary>Draws one row of cells, each text wrapped within its column, and returns its height.</summary>
-        Private Function DrawRow(ByVal g As Graphics, ByVal RowFont As Font, ByVal Texts As List(Of String), ByVal Widths As List(Of Single), ByVal Left As Single, ByVal Top As Single) As Single
-            Dim Height As Single = RowHeight(g, RowFont, Texts, Widths)
+        ''' <summary>Draws one row of cells Height high, each text wrapped within its column, and returns its height.</summary>
+        Private Function DrawRow(ByVal g As Graphics, ByVal RowFont As Font, ByVal Texts As List(Of String), ByVal Widths As List(Of Single), ByVal Left As Single, ByVal Top As Single, ByVal Height As Single) As Single
             For i = 0 To Texts.Count - 1
                 g.DrawRectangle(Pens.Black, Left, Top, Widths(i), Height)
                 g.DrawString(Texts(i), RowFont, Brushes.Black, New RectangleF(Left + 2, Top + 2, Widths(i) - 4, Height - 4))
