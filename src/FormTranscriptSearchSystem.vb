@@ -82,6 +82,7 @@ Public Class FormTranscriptSearchSystem
         If My.Settings.CurrentCase.ToLower.EndsWith(".zip") Then
             Using zip As ZipFile = ZipFile.Read(My.Settings.CurrentCase)
                 zip.Password = My.Settings.CurrentPassword
+                zip.Encryption = EncryptionAlgorithm.WinZipAes256
                 zip.UpdateEntry(CaseEntryName, CaseText)
                 zip.Save()
             End Using
@@ -110,6 +111,7 @@ Public Class FormTranscriptSearchSystem
         Dim brush As New System.Drawing.Drawing2D.LinearGradientBrush _
             (New Point(0, 0), New Point(0, Me.Height), Color.AliceBlue, Color.PowderBlue)
         e.Graphics.FillRectangle(brush, Me.ClientRectangle)
+        brush.Dispose()
     End Sub
 
     Private Sub FormTranscriptSearchSystem_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -11,7 +11,7 @@ Public Class NewCaseForm
         End If
 
         'catch invalid file name
-        If (TextBoxNameOfCase.Text = "" Or TextBoxNameOfCase.Text.Contains(".")) Then
+        If (TextBoxNameOfCase.Text = "" Or TextBoxNameOfCase.Text.Contains(".") Or TextBoxNameOfCase.Text.IndexOfAny(System.IO.Path.GetInvalidFileNameChars()) >= 0 Or TextBoxNameOfCase.Text.Contains("\")) Then
             MessageBox.Show("Not a valid file name.", "Save Error")
             Exit Sub
         End If
@@ -44,6 +44,7 @@ Public Class NewCaseForm
 
             Using zip As New ZipFile(My.Settings.CurrentCase)
                 zip.Password = My.Settings.CurrentPassword
+                zip.Encryption = EncryptionAlgorithm.WinZipAes256
                 ' The archive holds one empty entry named after the case, e.g. "Smith.zip" holds
                 ' "Smith.txt".
                 zip.AddEntry(My.Settings.CurrentCaseJustName.Replace(".zip", ".txt"), "")
@@ -109,6 +110,7 @@ Public Class NewCaseForm
 
 
         g.FillRectangle(brush, Me.ClientRectangle)
+        brush.Dispose()
 
     End Sub
 

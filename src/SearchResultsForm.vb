@@ -325,7 +325,7 @@ Public Class SearchResultsForm
         ' left alone. With WordsBeforeAndAfter = 2 both "{0,5}" become "{0,2}", allowing up to two
         ' context words on each side.
         pattern = pattern.Replace("5", WordsBeforeAndAfter.ToString)
-        pattern = pattern.Replace("the", WordToFind.Trim)
+        pattern = pattern.Replace("the", System.Text.RegularExpressions.Regex.Escape(WordToFind.Trim))
 
         Dim Matches As System.Text.RegularExpressions.MatchCollection
         Dim MyRegEx As System.Text.RegularExpressions.Regex
@@ -475,8 +475,8 @@ Public Class SearchResultsForm
     End Sub
     ''' <summary>
     ''' Swit True takes the first NumW words and False the last NumW. Each token carries its leading
-    ''' separator, so joining them keeps the spacing. NumW must not exceed the number of tokens.
-    ''' When NumW is 0 or less the result is Nothing.
+    ''' separator, so joining them keeps the spacing. When NumW exceeds the number of tokens all of
+    ''' them are taken, and when it is 0 or less the result is Nothing.
     ''' </summary>
     Private Function GetNWordsFromStringStartEnd(ByVal Mystr As String, ByVal NumW As Integer, ByVal Swit As Boolean) As String
         Dim strmatches As System.Text.RegularExpressions.MatchCollection
@@ -484,11 +484,11 @@ Public Class SearchResultsForm
         Dim i As Integer
         Dim CharsToGet As String = Nothing
         If Swit = True Then
-            For i = 0 To NumW - 1
+            For i = 0 To Math.Min(NumW, strmatches.Count) - 1
                 CharsToGet = CharsToGet & strmatches.Item(i).Value
             Next
         Else
-            For i = strmatches.Count - NumW To strmatches.Count - 1
+            For i = Math.Max(strmatches.Count - NumW, 0) To strmatches.Count - 1
                 CharsToGet = CharsToGet & strmatches.Item(i).Value
             Next
         End If
@@ -575,9 +575,10 @@ Public Class SearchResultsForm
                 ' DotNetZip's filename constructor reads an existing archive when the file exists,
                 ' so new entries are added beside the old ones.
                 Using zip1 As Ionic.Zip.ZipFile = New Ionic.Zip.ZipFile(SaveResultsDialog.FileName)
-                    ' The password must be set before AddEntry so the entry added afterwards is
-                    ' encrypted with it.
+                    ' The password and encryption must be set before AddEntry so the entry added
+                    ' afterwards is encrypted with them.
                     zip1.Password = My.Settings.CurrentPassword
+                    zip1.Encryption = Ionic.Zip.EncryptionAlgorithm.WinZipAes256
                     ' Example: a new archive gives "_results_-1.rtf", and an archive already
                     ' holding 3 entries gives "_results_2.rtf".
                     zip1.AddEntry(My.Settings.CurrentCaseJustName.Replace(".zip", "") & "_results_" & Convert.ToString(zip1.Entries.Count - 1) & ".rtf", RTFString)
@@ -620,6 +621,7 @@ Public Class SearchResultsForm
         Dim brush As Drawing2D.LinearGradientBrush
         brush = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(0, Me.Height), Color.AliceBlue, Color.PowderBlue)
         graphic.FillRectangle(brush, Me.ClientRectangle)
+        brush.Dispose()
     End Sub
 
     Private Sub SearchResultsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

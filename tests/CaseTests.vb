@@ -10,6 +10,8 @@ Public Class CaseTests
     <Test> Public Sub NewCaseRefusesBadNamesMismatchedPasswordsAndDuplicates()
         Assert.That(CreateCase("", ""), Iz.EqualTo({"Not a valid file name."}))
         Assert.That(CreateCase("a.b", ""), Iz.EqualTo({"Not a valid file name."}))
+        Assert.That(CreateCase("a/b", ""), Iz.EqualTo({"Not a valid file name."}))
+        Assert.That(CreateCase("a\b", ""), Iz.EqualTo({"Not a valid file name."}))
         Assert.That(CreateCase("Jones", "secret", "other"), Iz.EqualTo({"Password confirmation does not match password"}))
         Assert.That(CreateCase("Jones", ""), Iz.Empty)
         Assert.That(CreateCase("Jones", "secret"), Iz.EqualTo({"Already case with same the same name."}))
@@ -24,14 +26,19 @@ Public Class CaseTests
     End Sub
 
     <Test> Public Sub NewCaseWithPasswordMakesAnEncryptedZip()
-        CreateCase("Brown", "secret")
+        Dim Password = "pw" & Guid.NewGuid.ToString("N")
+        CreateCase("Brown", Password)
         Using Zip = ZipFile.Read(Settings.CaseFolder & "Brown.zip")
             Assert.That(Zip.EntryFileNames, Iz.EqualTo({"Brown.txt"}))
-            Assert.That(Zip("Brown.txt").UsesEncryption)
+            Assert.That(Zip("Brown.txt").Encryption, Iz.EqualTo(EncryptionAlgorithm.WinZipAes256))
         End Using
-        Assert.That(ZipFile.CheckZipPassword(Settings.CaseFolder & "Brown.zip", "secret"))
+        Assert.That(ZipFile.CheckZipPassword(Settings.CaseFolder & "Brown.zip", Password))
         Assert.That(MainWindow.Text, Iz.EqualTo("Transcript Search System (Brown)"))
-        Assert.That(Settings.CurrentPassword, Iz.EqualTo("secret"))
+        Assert.That(Settings.CurrentPassword, Iz.EqualTo(Password))
+        ' The password stays out of the settings file that Save writes.
+        For Each SettingsFile In IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", IO.SearchOption.AllDirectories)
+            Assert.That(IO.File.ReadAllText(SettingsFile), Does.Not.Contain(Password))
+        Next
     End Sub
 
     <Test> Public Sub CancelClosesTheNewCaseDialog()
@@ -54,6 +61,11 @@ Public Class CaseTests
         Next
         MainWindow.ButtonSaveCase.PerformClick()
         Assert.That(MainWindow.NeverSaved, Iz.False)
+        If Password <> "" Then
+            Using Zip = ZipFile.Read(Settings.CurrentCase)
+                Assert.That(Zip("Case.txt").Encryption, Iz.EqualTo(EncryptionAlgorithm.WinZipAes256))
+            End Using
+        End If
         Dim CaseFile = Settings.CurrentCase
         MainWindow.ClearAllData()
 

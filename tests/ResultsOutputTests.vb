@@ -37,7 +37,7 @@ Public Class ResultsOutputTests
         Answering(Sub() Results.SaveResults.PerformClick())
         Using Zip = ZipFile.Read(ZipPath)
             Assert.That(Zip.EntryFileNames, Iz.EquivalentTo({"Brown_results_-1.rtf", "Brown_results_0.rtf"}))
-            Assert.That(Zip("Brown_results_0.rtf").UsesEncryption)
+            Assert.That(Zip("Brown_results_0.rtf").Encryption, Iz.EqualTo(EncryptionAlgorithm.WinZipAes256))
             Using Reader As New IO.StreamReader(Zip("Brown_results_0.rtf").OpenReader("secret"))
                 Assert.That(Reader.ReadToEnd(), Iz.EqualTo(Saved))
             End Using

@@ -30,6 +30,17 @@ Public Class SearchTests
         Results.Close()
     End Sub
 
+    <Test> Public Sub AWordWithBracketsOrDotsIsFoundAsTyped()
+        Dim Wpd = MakeWpd(IO.Path.Combine(Folder, "f.wpd"), "Mrs Smith met Mr. Jones under rule (b today")
+        Assert.That(Rows(Search("Mr.", 1, False, Wpd)), Iz.EqualTo({"f.wpd|Page 1|met Mr. Jones"}))
+        Assert.That(Rows(Search("(b", 1, False, Wpd)), Iz.EqualTo({"f.wpd|Page 1|rule (b today"}))
+    End Sub
+
+    <Test> Public Sub ANearlyBlankPageDoesNotStopTheRestOfTheFile()
+        Dim Wpd = MakeWpd(IO.Path.Combine(Folder, "g.wpd"), "He drove the blue car", "Stop", "Later the car was gone")
+        Assert.That(Rows(Search("car", 2, False, Wpd)).Last, Iz.EqualTo("|Page 3|Later the car was gone"))
+    End Sub
+
     <Test> Public Sub WholeWordsAndCaseSensitivityNarrowTheHits()
         Dim Wpd = MakeWpd(IO.Path.Combine(Folder, "d.wpd"), "They sold the carpet and the car together")
         Assert.That(Rows(Search("car", 1, False, Wpd)).Count, Iz.EqualTo(2))

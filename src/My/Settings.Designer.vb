@@ -5,8 +5,8 @@ Option Explicit On
 Namespace My
 
     ''' <summary>
-    ''' The program's user-scoped settings: the current case, its password, the case and install
-    ''' folders, the help file and the font sizes of the results grid and of the printout.
+    ''' The program's user-scoped settings: the current case, the case and install folders, the help
+    ''' file and the font sizes of the results grid and of the printout; and the case's password.
     ''' </summary>
     <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()> _
     Partial Friend NotInheritable Class MySettings
@@ -40,15 +40,8 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")> _
-        Public Property CurrentPassword() As String
-            Get
-                Return CType(Me("CurrentPassword"), String)
-            End Get
-            Set(ByVal value As String)
-                Me("CurrentPassword") = value
-            End Set
-        End Property
+        ''' <summary>Held in memory only, so that Save never writes the case password to the settings file.</summary>
+        Public Property CurrentPassword() As String = ""
 
         <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")> _
         Public Property CaseFolder() As String
