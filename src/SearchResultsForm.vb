@@ -131,7 +131,7 @@ Public Class SearchResultsForm
         End Try
     End Function
 
-    Private Sub MyGridView_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles SearchResultsGrid.EditingControlShowing
+    Private Sub SearchResultsGrid_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles SearchResultsGrid.EditingControlShowing
         ' Every column is a DataGridViewTextBoxColumn, so the editing control is always a TextBox.
         Dim EditBox As TextBox = CType(e.Control, TextBox)
         EditBox.Multiline = True
@@ -474,22 +474,22 @@ Public Class SearchResultsForm
         End If
     End Sub
     ''' <summary>
-    ''' Swit True takes the first NumW words and False the last NumW. Each token carries its leading
-    ''' separator, so joining them keeps the spacing. When NumW exceeds the number of tokens all of
-    ''' them are taken, and when it is 0 or less the result is Nothing.
+    ''' FromStart True takes the first NumWords words and False the last NumWords. Each token carries
+    ''' its leading separator, so joining them keeps the spacing. When NumWords exceeds the number of
+    ''' tokens all of them are taken, and when it is 0 or less the result is Nothing.
     ''' </summary>
-    Private Function GetNWordsFromStringStartEnd(ByVal Mystr As String, ByVal NumW As Integer, ByVal Swit As Boolean) As String
-        Dim strmatches As System.Text.RegularExpressions.MatchCollection
-        strmatches = SplitWords(Mystr)
+    Private Function GetNWordsFromStringStartEnd(ByVal InputString As String, ByVal NumWords As Integer, ByVal FromStart As Boolean) As String
+        Dim Words As System.Text.RegularExpressions.MatchCollection
+        Words = SplitWords(InputString)
         Dim i As Integer
         Dim CharsToGet As String = Nothing
-        If Swit = True Then
-            For i = 0 To Math.Min(NumW, strmatches.Count) - 1
-                CharsToGet = CharsToGet & strmatches.Item(i).Value
+        If FromStart = True Then
+            For i = 0 To Math.Min(NumWords, Words.Count) - 1
+                CharsToGet = CharsToGet & Words.Item(i).Value
             Next
         Else
-            For i = Math.Max(strmatches.Count - NumW, 0) To strmatches.Count - 1
-                CharsToGet = CharsToGet & strmatches.Item(i).Value
+            For i = Math.Max(Words.Count - NumWords, 0) To Words.Count - 1
+                CharsToGet = CharsToGet & Words.Item(i).Value
             Next
         End If
         Return CharsToGet
@@ -500,11 +500,11 @@ Public Class SearchResultsForm
     Private Function SplitWords(ByVal MyInputString As String) As System.Text.RegularExpressions.MatchCollection
         Dim ProperPattern As String = "(?:[^a-zA-Z'-]+[a-zA-Z'-]+)"
         Dim WordReg As System.Text.RegularExpressions.Regex
-        Dim proprtymatches As System.Text.RegularExpressions.MatchCollection
+        Dim WordMatches As System.Text.RegularExpressions.MatchCollection
 
         WordReg = New System.Text.RegularExpressions.Regex(ProperPattern, System.Text.RegularExpressions.RegexOptions.None)
-        proprtymatches = WordReg.Matches(MyInputString, 0) 'text to search, starting position in text.
-        Return proprtymatches
+        WordMatches = WordReg.Matches(MyInputString, 0) 'text to search, starting position in text.
+        Return WordMatches
     End Function
     ''' <summary>
     ''' A word counts only when a non-letter precedes it. Example: "cat" gives 0, " cat dog" gives
@@ -513,11 +513,11 @@ Public Class SearchResultsForm
     Public Function CountWords(ByVal MyInputString As String) As Integer
         Dim ProperPattern As String = "(?:[^a-zA-Z'-]+[a-zA-Z'-]+)"
         Dim WordReg As System.Text.RegularExpressions.Regex
-        Dim proprtymatches As System.Text.RegularExpressions.MatchCollection
+        Dim WordMatches As System.Text.RegularExpressions.MatchCollection
 
         WordReg = New System.Text.RegularExpressions.Regex(ProperPattern, System.Text.RegularExpressions.RegexOptions.None)
-        proprtymatches = WordReg.Matches(MyInputString, 0) 'text to search, starting position in text.
-        Return proprtymatches.Count
+        WordMatches = WordReg.Matches(MyInputString, 0) 'text to search, starting position in text.
+        Return WordMatches.Count
     End Function
     Private Sub GeneratePrintResultsForm()
         ' The one PrintForm instance is reused, so it is cleared first to keep repeated prints
