@@ -49,7 +49,6 @@ Public Class NewCaseForm
                 ' "Smith.txt".
                 zip.AddEntry(My.Settings.CurrentCaseJustName.Replace(".zip", ".txt"), "")
                 zip.Save(My.Settings.CurrentCase)
-                zip.Dispose()
             End Using
             My.Settings.Save()
             FormTranscriptSearchSystem.Text = "Transcript Search System (" & My.Settings.CurrentCaseJustName.Substring(0, My.Settings.CurrentCaseJustName.IndexOf(".")) & ")"
@@ -65,7 +64,6 @@ Public Class NewCaseForm
 
             Dim saver As System.IO.FileStream
             saver = System.IO.File.Create(My.Settings.CurrentCase)
-            saver.Dispose()
             saver.Close()
 
             My.Settings.Save()

@@ -583,7 +583,6 @@ Public Class SearchResultsForm
                     ' holding 3 entries gives "_results_2.rtf".
                     zip1.AddEntry(My.Settings.CurrentCaseJustName.Replace(".zip", "") & "_results_" & Convert.ToString(zip1.Entries.Count - 1) & ".rtf", RTFString)
                     zip1.Save()
-                    zip1.Dispose()
                 End Using
             End If
         End If
